@@ -60,7 +60,7 @@ Public Class int_pW_LanguageText
 
   Private Shared Function AppPath() As String
     ' Rückgabe komplette Dateinamen mit Pfad
-    Dim B = Path.GetDirectoryName(Assembly.GetExecutingAssembly.GetName.CodeBase.ToString)
+    Dim B = Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location)
     Return B
   End Function   ' AppPath()
 

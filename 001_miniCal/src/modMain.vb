@@ -37,7 +37,7 @@ Module modMain
     Private readyState As Boolean = False
     Public swDBEventEnabled As Boolean = False
 
-    Private Declare Function SystemParametersInfo Lib "CoreDll" (ByVal uiAction As Integer, ByVal uiParam As Integer, ByRef pvParam As String, ByVal fWinIni As Integer) As Integer
+    Private Declare Function SystemParametersInfo Lib "CoreDll" (ByVal uiAction As Integer, ByVal uiParam As Integer, ByVal pvParam As String, ByVal fWinIni As Integer) As Integer
 
     Private Const SPI_GETPLATFORMTYPE As Integer = &H101
 
@@ -96,7 +96,7 @@ Module modMain
     End Sub
     Public Function AppPath() As String
         Dim strAppPath As String
-        strAppPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase.ToString)
+        strAppPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
         Return strAppPath
     End Function
 
