@@ -40,9 +40,12 @@ Friend Module Ui
         Dim pending As New List(Of Func(Of Boolean))(steps)
         Dim failure As Exception = Nothing
         Dim deadline As Date = Date.Now.AddSeconds(60)
+        Dim posted As Boolean = False
         Dim thread As New Thread(
             Sub()
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+                Dim messages As New Control
+                messages.CreateControl()
                 AddHandler timer.Tick,
                     Sub()
                         If failure Is Nothing AndAlso Date.Now > deadline Then failure = New TimeoutException("step " & (steps.Length - pending.Count + 1) & " found no window to act on")
@@ -53,14 +56,21 @@ Friend Module Ui
                             Next
                             Return
                         End If
-                        If pending.Count = 0 Then Return
+                        If posted OrElse pending.Count = 0 Then Return
+                        ' The step runs from the message loop, so while it waits in a dialog the
+                        ' timer goes on and the next step can answer that dialog.
                         Dim nextStep As Func(Of Boolean) = pending(0)
                         pending.RemoveAt(0)
-                        Try
-                            If Not nextStep() Then pending.Insert(0, nextStep)
-                        Catch ex As Exception
-                            failure = If(TypeOf ex Is TargetInvocationException, ex.InnerException, ex)
-                        End Try
+                        posted = True
+                        messages.BeginInvoke(New Action(
+                            Sub()
+                                posted = False
+                                Try
+                                    If Not nextStep() Then pending.Insert(0, nextStep)
+                                Catch ex As Exception
+                                    failure = If(TypeOf ex Is TargetInvocationException, ex.InnerException, ex)
+                                End Try
+                            End Sub))
                     End Sub
                 timer.Start()
                 Try
@@ -69,6 +79,7 @@ Friend Module Ui
                     If failure Is Nothing Then failure = ex
                 End Try
                 timer.Dispose()
+                messages.Dispose()
             End Sub)
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
