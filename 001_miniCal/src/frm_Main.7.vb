@@ -120,7 +120,7 @@ Partial Public Class frm_Main
 
                     evActiveEnabled = False
                     aAppointment.ShowDialog()
-                    evActiveEnabled = False
+                    evActiveEnabled = True
                     swCurrCat = dvCategories.Items(0).Text
                     ' Suppresses dvCategories_ItemChanged while the category list is rebuilt.
                     swLoaded = False

@@ -59,6 +59,21 @@ Public Class ItemTests
     End Sub
 
     <Fact>
+    Public Sub AfterAnEditActivationReadsTheStoreAgain()
+        Prepare(Appt(1, "Dentist", Today))
+        RunMain(Answer("OK"),
+                OnMain(Sub(f) ClickCell(f.advData, 1, 3)),
+                Editor(Sub(item) item.Subject = "Doctor", "OK"),
+                OnMain(Sub(f)
+                           File.WriteAllText(Path.Combine(Folder, "pim.xml"), "<pim>" & Appt(1, "Doctor", Today) & Appt(2, "Gym", Today) & "</pim>")
+                           GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+                           f.cmdToday.PerformClick()
+                           Assert.Equal({"Today (" & Today.ToShortDateString & ")", "Doctor", "Gym"}, Rows(f.advData))
+                           f.Close()
+                       End Sub))
+    End Sub
+
+    <Fact>
     Public Sub DeleteAsksFirst()
         Prepare(Appt(1, "Dentist", Today) & Tsk(2, "Rent", Today))
         RunMain(Answer("OK"),
