@@ -330,7 +330,8 @@ Public Class DetailView
             If i.Visible Then
                 i.Caption.SetBounds(0, top, LabelWidth, i.Height)
                 i.Editor.SetBounds(LabelWidth, top, Math.Max(Width - LabelWidth, 0), i.Height)
-                top += i.Height
+                ' A drop-down list keeps the height its font needs, which may be more.
+                top += Math.Max(i.Height, i.Editor.Height)
             End If
         Next
     End Sub
