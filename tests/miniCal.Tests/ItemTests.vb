@@ -43,7 +43,7 @@ Public Class ItemTests
     End Sub
 
     <Fact>
-    Public Sub EditOpensTheItemAndTheListShowsTheChange()
+    Public Sub EditShowsTheChangeAndActivationStillReadsTheStore()
         Prepare(Appt(1, "Dentist", Today))
         RunMain(Answer("OK"),
                 OnMain(Sub(f) ClickCell(f.advData, 1, 3)),
@@ -53,18 +53,8 @@ Public Class ItemTests
                        End Sub, "OK"),
                 OnMain(Sub(f)
                            Assert.Equal({"Today (" & Today.ToShortDateString & ")", "Doctor"}, Rows(f.advData))
-                           f.Close()
-                       End Sub))
-        Assert.Contains("<Subject>Doctor</Subject>", Store())
-    End Sub
-
-    <Fact>
-    Public Sub AfterAnEditActivationReadsTheStoreAgain()
-        Prepare(Appt(1, "Dentist", Today))
-        RunMain(Answer("OK"),
-                OnMain(Sub(f) ClickCell(f.advData, 1, 3)),
-                Editor(Sub(item) item.Subject = "Doctor", "OK"),
-                OnMain(Sub(f)
+                           Assert.Contains("<Subject>Doctor</Subject>", Store())
+                           ' Another program adds an appointment; the next activation reads it.
                            File.WriteAllText(Path.Combine(Folder, "pim.xml"), "<pim>" & Appt(1, "Doctor", Today) & Appt(2, "Gym", Today) & "</pim>")
                            GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
                            f.cmdToday.PerformClick()
