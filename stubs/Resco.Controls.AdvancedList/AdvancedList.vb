@@ -232,17 +232,6 @@ Public Class RowCollection
         owner.Changed()
     End Sub
 
-    Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As Row)
-        item.Owner = owner
-        MyBase.SetItem(index, item)
-        owner.Changed()
-    End Sub
-
-    Protected Overrides Sub RemoveItem(ByVal index As Integer)
-        MyBase.RemoveItem(index)
-        owner.Changed()
-    End Sub
-
     Protected Overrides Sub ClearItems()
         MyBase.ClearItems()
         owner.Changed()
