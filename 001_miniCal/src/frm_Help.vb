@@ -34,4 +34,9 @@ Public Class frm_Help
     brwsHelp.Navigate(New Uri(Anchor))
 
   End Sub
+
+  Private Sub frm_Help_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    ' Closing the window returns OK, as the ok button in the device's title bar does.
+    Me.DialogResult = Windows.Forms.DialogResult.OK
+  End Sub
 End Class

@@ -101,6 +101,8 @@ Partial Public Class frm_Main
 	End Sub
 
 	Private Sub BuildMenu()
+		' The menu bar lies outside the form on the device, so the client area is kept as it is.
+		Dim formArea As System.Drawing.Size = Me.ClientSize
 		' Clearing first lets this run again after settings are saved without duplicating items.
 		Me.mnuMain.MenuItems.Clear()
 		' In this style, each top-level item opens the pop-up list through pWmenClick. Otherwise,
@@ -195,6 +197,7 @@ Partial Public Class frm_Main
 
 			AddHandler menItemNew.Click, AddressOf WM5MenClick
 		End If
+		Me.ClientSize = formArea
 
 	End Sub
 
@@ -353,13 +356,13 @@ Partial Public Class frm_Main
 			Call setMenuList()
 			Select Case Me.wkMenuIndex
 				Case MenuType.mnuNew
-					Me.advL_MenuSys.Location = New System.Drawing.Point(0, Me.Height - Me.advL_MenuSys.Height)
+					Me.advL_MenuSys.Location = New System.Drawing.Point(0, Me.ClientSize.Height - Me.advL_MenuSys.Height)
 				Case MenuType.mnuData
-					Me.advL_MenuSys.Location = New System.Drawing.Point(30, Me.Height - Me.advL_MenuSys.Height)
+					Me.advL_MenuSys.Location = New System.Drawing.Point(30, Me.ClientSize.Height - Me.advL_MenuSys.Height)
 				Case MenuType.mnuExtra
 					' The list is pinned to the bottom of the form. Only the Extras offset is
 					' scaled: 60 becomes 120 at 192 DPI.
-					Me.advL_MenuSys.Location = New System.Drawing.Point(CInt(CSng(60) * Me.CurrentAutoScaleDimensions.Width / 96.0!), Me.Height - Me.advL_MenuSys.Height)
+					Me.advL_MenuSys.Location = New System.Drawing.Point(CInt(CSng(60) * Me.CurrentAutoScaleDimensions.Width / 96.0!), Me.ClientSize.Height - Me.advL_MenuSys.Height)
 			End Select
 		End If
 

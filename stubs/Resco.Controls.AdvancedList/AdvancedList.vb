@@ -118,10 +118,25 @@ Public Class SeparatorCell
 End Class
 
 Public Class RowTemplate
+    Private backColorValue As Color = Color.White
+    Friend Owner As AdvancedList
+
     Public Property Name As String = ""
     Public Property Height As Integer = 16
-    Public Property BackColor As Color = Color.White
     Public ReadOnly Property CellTemplates As New Collection(Of Cell)
+
+    ''' <summary>
+    ''' Setting it repaints the list that holds the template.
+    ''' </summary>
+    Public Property BackColor As Color
+        Get
+            Return backColorValue
+        End Get
+        Set(ByVal value As Color)
+            backColorValue = value
+            If Owner IsNot Nothing Then Owner.Invalidate()
+        End Set
+    End Property
 
     ''' <summary>
     ''' A template with copies of this one's cells, so the copy's cells can be changed alone.
@@ -137,6 +152,17 @@ End Class
 
 Public Class TemplateCollection
     Inherits Collection(Of RowTemplate)
+
+    Private ReadOnly owner As AdvancedList
+
+    Friend Sub New(ByVal owner As AdvancedList)
+        Me.owner = owner
+    End Sub
+
+    Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As RowTemplate)
+        item.Owner = owner
+        MyBase.InsertItem(index, item)
+    End Sub
 
     Default Public Overloads ReadOnly Property Item(ByVal name As String) As RowTemplate
         Get
@@ -255,7 +281,7 @@ Public Class AdvancedList
     Private ReadOnly measure As Graphics = Graphics.FromImage(New Bitmap(1, 1))
     Private border As BorderStyle
 
-    Public ReadOnly Property Templates As New TemplateCollection
+    Public ReadOnly Property Templates As TemplateCollection
     Public ReadOnly Property DataRows As RowCollection
     Public Property GridColor As Color
     Public Property ScrollbarWidth As Integer
@@ -265,6 +291,7 @@ Public Class AdvancedList
 
     Public Sub New()
         DataRows = New RowCollection(Me)
+        Templates = New TemplateCollection(Me)
         AutoScroll = True
         DoubleBuffered = True
         BackColor = Color.White

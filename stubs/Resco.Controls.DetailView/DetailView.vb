@@ -272,6 +272,7 @@ Public Class ItemCollection
         item.Owner = owner
         owner.Controls.Add(item.Caption)
         owner.Controls.Add(item.Editor)
+        owner.Adopt(item.Editor)
         owner.Arrange()
     End Sub
 End Class
@@ -317,6 +318,14 @@ Public Class DetailView
 
     Friend Sub RaiseItemClick(ByVal item As Item)
         RaiseEvent ItemClick(Me, New ItemEventArgs(item))
+    End Sub
+
+    ''' <summary>
+    ''' A key pressed in an item's editor, and the focus it takes, are the DetailView's own.
+    ''' </summary>
+    Friend Sub Adopt(ByVal editor As Control)
+        AddHandler editor.KeyDown, Sub(sender, e) OnKeyDown(e)
+        AddHandler editor.GotFocus, Sub(sender, e) OnGotFocus(e)
     End Sub
 
     ''' <summary>

@@ -39,6 +39,12 @@ Public Class ColorSelectorTests
                                             Assert.Equal(Rgb(grid), Rgb(f.Sample_BackColor.BackColor))
                                             f.cmdChooseBack.PerformClick()
                                             Assert.Equal("255,255,255", Rgb(f.Sample_BackColor.BackColor))
+                                            Pick(f, "List header")
+                                            Dim repainted As Boolean = False
+                                            AddHandler f.Sample_Adv.Invalidated, Sub() repainted = True
+                                            ClickCell(f.advColors, 1, 2)
+                                            Assert.True(repainted)
+                                            f.cmdChooseBack.PerformClick()
                                             Pick(f, "Buttons")
                                             ClickCell(f.advColors, 1, 2)
                                             f.cmdChooseOK.PerformClick()

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports Resco.Controls.DetailView
 Imports Xunit
 
@@ -27,6 +28,9 @@ Public Class MenuTests
                            f.Button21.PerformClick()
                            Assert.True(combo.DroppedDown)
                            combo.DroppedDown = False
+                           Dim editor As Control = f.dvCategories.Controls.OfType(Of ComboBox).Single
+                           GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(editor, {New KeyEventArgs(Keys.Left)})
+                           Assert.True(f.cmdMonthUp.Focused)
                            combo.SelectedIndex = 2
                        End Sub),
                 Answer("OK", Sub(text) Assert.Equal("The category filter is available in the registered version only.", text)),
@@ -47,8 +51,12 @@ Public Class MenuTests
             Prepare()
             RunMain(Answer("OK"),
                     OnMain(Sub(f)
+                               Assert.Equal(New Size(240, 268), f.ClientSize)
                                Assert.Equal({"New", "Data", "Extras"}, Texts(f.Menu.MenuItems))
-                               f.Menu.MenuItems(2).PerformClick()
+                               For Each menu As Integer In {0, 1, 2}
+                                   f.Menu.MenuItems(menu).PerformClick()
+                                   Assert.True(f.ClientRectangle.Contains(f.advL_MenuSys.Bounds))
+                               Next
                                Assert.True(f.advL_MenuSys.Visible)
                                Assert.Equal({"Settings", "Register", "Help", "Colors"}, f.advL_MenuSys.DataRows.Select(Function(r) CStr(r(1))))
                                f.Menu.MenuItems(2).PerformClick()
@@ -64,7 +72,7 @@ Public Class MenuTests
         Finally
             Console.SetOut(output)
         End Try
-        Assert.Equal({"play \Windows\MenuPop.wav", "play \Windows\MenuPop.wav", "play \Windows\hwandsw.wav"}, sounds.ToString.Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries))
+        Assert.Equal({"play \Windows\MenuPop.wav", "play \Windows\MenuPop.wav", "play \Windows\MenuPop.wav", "play \Windows\MenuPop.wav", "play \Windows\hwandsw.wav"}, sounds.ToString.Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries))
 
         Prepare(menuStyle:=1)
         RunMain(Answer("OK"),

@@ -13,6 +13,7 @@ Public Class StartTests
                                         Assert.Equal("Help", f.lblHeader.Text)
                                         f.Close()
                                     End Sub),
+                OnForm(Of frm_Settings)(Sub(f) f.mnuCancel.PerformClick()),
                 Answer("OK", Sub(text) Assert.StartsWith("This is an unregistered copy." & vbNewLine, text)),
                 OnMain(Sub(f)
                            Assert.Equal("Appointments", f.lblHeader.Text)
