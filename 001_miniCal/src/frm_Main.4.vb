@@ -66,7 +66,7 @@ Partial Public Class frm_Main
                 ' The date is joined into the filter as text, so its format follows the current
                 ' culture's Date-to-String conversion. FindNext below continues with this same
                 ' filter.
-                appToday = apps.Items.Find("[Start] = """ & dtToday.Date & """")
+                appToday = apps.Items.Find("[Start] >= """ & dtToday.Date & """ AND [Start] < """ & dtToday.AddDays(1).Date & """")
                 If Not appToday Is Nothing Then
                     Dim Show As Boolean = False
                     ' Unregistered rule: while fewer than three IDs are recorded, the appointment
@@ -191,10 +191,10 @@ Partial Public Class frm_Main
             Dim ItemIDNextWeek As String
 
             Try
-                ' Both bounds are taken at midnight through .Date. The lower one is exclusive and
-                ' the upper one inclusive. Example: dtToday of 10 March gives after 10 March up to
-                ' 17 March.
-                appToday = apps.Items.Find("[Start] > """ & dtToday.Date & """ AND [Start] <= """ & dtToday.AddDays(7).Date & """")
+                ' Both bounds are taken at midnight through .Date. The lower one is inclusive and
+                ' the upper one exclusive. Example: dtToday of 10 March gives 11 March up to the
+                ' end of 17 March.
+                appToday = apps.Items.Find("[Start] >= """ & dtToday.AddDays(1).Date & """ AND [Start] < """ & dtToday.AddDays(8).Date & """")
 
                 If Not appToday Is Nothing Then
                     Dim Show As Boolean = False
@@ -309,9 +309,10 @@ Partial Public Class frm_Main
 
 
                 Try
-                    ' The range runs from after dtToday plus 7 through the month's last day taken
-                    ' from DaysInMonth. Example: 10 March gives after 17 March up to 31 March.
-                    appToday = apps.Items.Find("[Start] > """ & dtToday.AddDays(7).Date & """ AND [Start] <= """ & New Date(dtToday.Year, dtToday.Month, DateTime.DaysInMonth(dtToday.Year, dtToday.Month)) & """")
+                    ' The range runs from dtToday plus 8 through the end of the month's last day,
+                    ' taken from DaysInMonth. Example: 10 March gives 18 March up to the end of 31
+                    ' March.
+                    appToday = apps.Items.Find("[Start] >= """ & dtToday.AddDays(8).Date & """ AND [Start] < """ & New Date(dtToday.Year, dtToday.Month, DateTime.DaysInMonth(dtToday.Year, dtToday.Month)).AddDays(1) & """")
                     If Not appToday Is Nothing Then
                         Dim Show As Boolean = False
                         If License.REGISTERED = False Then
@@ -425,7 +426,7 @@ Partial Public Class frm_Main
                     ' AddMonths(1) supplies only the year and month, so December rolls into
                     ' January of the next year. Its day part is not used, so 31 January still
                     ' yields February.
-                    appToday = apps.Items.Find("[Start] >= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, dtToday.AddDays(8).Day) & """ AND [Start] <= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, DateTime.DaysInMonth(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month)) & """")
+                    appToday = apps.Items.Find("[Start] >= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, dtToday.AddDays(8).Day) & """ AND [Start] < """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, DateTime.DaysInMonth(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month)).AddDays(1) & """")
 
                     If Not appToday Is Nothing Then
                         Dim Show As Boolean = False
@@ -524,8 +525,9 @@ Partial Public Class frm_Main
                 End Try
             Else
                 Try
-                    ' The whole of next month, from day 1 to the last day given by DaysInMonth.
-                    appToday = apps.Items.Find("[Start] >= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, 1) & """ AND [Start] <= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, DateTime.DaysInMonth(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month)) & """")
+                    ' The whole of next month, from day 1 to the end of the last day given by
+                    ' DaysInMonth.
+                    appToday = apps.Items.Find("[Start] >= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, 1) & """ AND [Start] < """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, DateTime.DaysInMonth(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month)).AddDays(1) & """")
 
                     If Not appToday Is Nothing Then
                         Dim Show As Boolean = False
@@ -826,9 +828,9 @@ Partial Public Class frm_Main
             Dim ItemIDThisMonth As String
 
             Try
-                ' The range runs from the 1st to the last day of dtToday's month via DaysInMonth,
-                ' so a leap-year February ends on the 29th.
-                appToday = apps.Items.Find("[Start] >= """ & New Date(dtToday.Year, dtToday.Month, 1) & """ AND [Start] <= """ & New Date(dtToday.Year, dtToday.Month, DateTime.DaysInMonth(dtToday.Year, dtToday.Month)) & """")
+                ' The range runs from the 1st to the end of the last day of dtToday's month via
+                ' DaysInMonth, so a leap-year February ends on the 29th.
+                appToday = apps.Items.Find("[Start] >= """ & New Date(dtToday.Year, dtToday.Month, 1) & """ AND [Start] < """ & New Date(dtToday.Year, dtToday.Month, DateTime.DaysInMonth(dtToday.Year, dtToday.Month)).AddDays(1) & """")
                 If Not appToday Is Nothing Then
                     Dim Show As Boolean = False
                     ' Same three-ID rule as in the grouped view, with appArray starting empty for

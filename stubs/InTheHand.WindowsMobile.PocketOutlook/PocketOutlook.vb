@@ -185,15 +185,15 @@ Public Class PimItemCollection(Of T As {PimItem, New})
 
     ''' <summary>
     ''' The first item in sort order that meets every clause of the filter, or Nothing. A clause
-    ''' compares a date field with a quoted date in the current culture by calendar day, as in
-    ''' [Start] &gt;= "3/1/2026"; clauses are joined by AND.
+    ''' compares a date field, its time included, with a quoted date in the current culture, as in
+    ''' [Start] &gt;= "3/1/2026" (midnight when it names no time); clauses are joined by AND.
     ''' </summary>
     Public Function Find(ByVal filter As String) As T
         Dim clauses As MatchCollection = Regex.Matches(filter, "\[(\w+)\]\s*(>=|<=|=|>|<)\s*""([^""]*)""")
         found = Ordered().FindAll(Function(item)
                                       For Each clause As Match In clauses
-                                          Dim value As Date = CDate(GetType(T).GetProperty(clause.Groups(1).Value).GetValue(item, Nothing)).Date
-                                          Dim order As Integer = value.CompareTo(Date.Parse(clause.Groups(3).Value, CultureInfo.CurrentCulture).Date)
+                                          Dim value As Date = CDate(GetType(T).GetProperty(clause.Groups(1).Value).GetValue(item, Nothing))
+                                          Dim order As Integer = value.CompareTo(Date.Parse(clause.Groups(3).Value, CultureInfo.CurrentCulture))
                                           Dim holds As Boolean
                                           Select Case clause.Groups(2).Value
                                               Case "=" : holds = order = 0

@@ -9,9 +9,11 @@ Public Class ListTests
         Return New Date(Today.AddMonths(1).Year, Today.AddMonths(1).Month, day)
     End Function
 
+    Private Shared ReadOnly LastOfNextMonth As Date = NextMonth(1).AddMonths(1).AddDays(-1)
+
     <Fact>
     Public Sub AppointmentsByDayAreGroupedUnderTheirHeaders()
-        Prepare(Appt(1, "Dentist", Today) & Appt(2, "Lunch", Today.AddDays(3)) & Appt(3, "Trip", NextMonth(28)))
+        Prepare(Appt(1, "Dentist", Today) & Appt(2, "Lunch", Today.AddDays(3)) & Appt(3, "Trip", LastOfNextMonth))
         RunMain(Answer("OK"), OnMain(Sub(f)
                                          Assert.Equal({"Today (" & Today.ToShortDateString & ")", "Dentist",
                                                        "Next seven days: " & Today.AddDays(1).ToShortDateString & " - " & Today.AddDays(7).ToShortDateString, "Lunch",
@@ -23,7 +25,7 @@ Public Class ListTests
 
     <Fact>
     Public Sub AppointmentsByMonthMoveAMonthAtATime()
-        Prepare(Appt(1, "Dentist", Today) & Appt(2, "Trip", NextMonth(28)))
+        Prepare(Appt(1, "Dentist", Today) & Appt(2, "Trip", LastOfNextMonth))
         RunMain(Answer("OK"), OnMain(Sub(f)
                                          f.cmdMonth.PerformClick()
                                          Assert.Equal({"Appointments in " & Format(Today, "MMMM"), "Dentist"}, Rows(f.advData))
@@ -133,6 +135,7 @@ Public Class ListTests
         RunMain(Answer("OK"), OnMain(Sub(f)
                                          Assert.Equal({"Today (12/28/2026)", "A", "Next seven days: 12/29/2026 - 1/4/2027", "B", "Appointments in January", "C"},
                                                       DayView(f, #12/28/2026#, "LoadAppointments", Appt(1, "A", #12/28/2026#) & Appt(2, "B", #1/4/2027#) & Appt(3, "C", #1/5/2027#)))
+                                         Assert.Equal({"Appointments in January", "D"}, DayView(f, #12/28/2026#, "LoadAppointments", Appt(4, "D", #1/31/2027#)))
                                          Assert.Equal({"Next seven days: 12/24/2026 - 12/30/2026", "A", "More in December", "B", "Appointments in January", "C"},
                                                       DayView(f, #12/23/2026#, "LoadAppointments", Appt(1, "A", #12/30/2026#) & Appt(2, "B", #12/31/2026#) & Appt(3, "C", #1/1/2027#)))
                                          Assert.Equal({"Next seven days: 2/1/2027 - 2/7/2027", "A", "Tasks in February", "B", "Tasks without due date", "C"},
