@@ -148,6 +148,9 @@ Module modMain
         ia.SetColorKey(transclr, transclr)
         rect = New Rectangle(0, 0, bmp.Width, bmp.Height)
         g.DrawImage(bmp, rect, 0, 0, bmp.Width, bmp.Height, GraphicsUnit.Pixel, ia)
+        g.Dispose()
+        bg.Dispose()
+        ia.Dispose()
         Return nB
     End Function
 
@@ -179,6 +182,7 @@ Module modMain
         oVersion = Environment.OSVersion
 
         If SystemParametersInfo(SPI_GETPLATFORMTYPE, strType.Length, strType, 0) <> 0 Then
+            strname = strType.TrimEnd(Chr(0), " "c)
 
             Debug.WriteLine(strType)
             ' Only OS major versions 3 to 5 are mapped; any other version returns Unknown.
