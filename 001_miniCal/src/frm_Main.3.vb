@@ -53,7 +53,9 @@ Partial Public Class frm_Main
                 If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     BuildMenu()
                 End If
+                frm.Dispose()
             End If
+            frmHelp.Dispose()
         End If
 
         If Not License.REGISTERED Then

@@ -291,21 +291,25 @@ Partial Public Class frm_Main
 						If mySettings.ShowDialog = DialogResult.OK Then
 							Me.BuildMenu()
 						End If
+						mySettings.Dispose()
 					Case 1
 						Cursor.Current = Cursors.WaitCursor
 						Dim myInfo As New frm_Info
 						If myInfo.ShowDialog <> DialogResult.OK Then
 						End If
+						myInfo.Dispose()
 					Case 2
 						Cursor.Current = Cursors.WaitCursor
 						Dim myForm As New frm_Help("")
 						myForm.ShowDialog()
+						myForm.Dispose()
 					Case 3
 						Cursor.Current = Cursors.WaitCursor
 						Dim colForm As New cylaRia.int.ColorSelector.frm_Main(colors, clsLang.LangKey)
 						If colForm.ShowDialog = DialogResult.OK Then
 							Me.SetColors()
 						End If
+						colForm.Dispose()
 				End Select
 
 			Case MenuType.mnuData 'Data
@@ -392,6 +396,7 @@ Partial Public Class frm_Main
 						If mySettings.ShowDialog = DialogResult.OK Then
 							Me.BuildMenu()
 						End If
+						mySettings.Dispose()
 				End Select
 
 		End Select
@@ -421,10 +426,12 @@ Partial Public Class frm_Main
 										CType(sender, System.Windows.Forms.MenuItem).Text = clsLang.getMessage("mnuExtras_Register")
 									End If
 								End If
+								myInfo.Dispose()
 							Case 1
 								Cursor.Current = Cursors.WaitCursor
 								Dim myForm As New frm_Help("")
 								myForm.ShowDialog()
+								myForm.Dispose()
 
 							Case 2
 								Cursor.Current = Cursors.WaitCursor
@@ -432,6 +439,7 @@ Partial Public Class frm_Main
 								If colForm.ShowDialog = DialogResult.OK Then
 									Me.SetColors()
 								End If
+								colForm.Dispose()
 						End Select
 				End Select
 		End Select
