@@ -81,7 +81,7 @@ Public Class int_pW_DatabaseHandling
     Catch ex As Exception
       MessageBox.Show(ex.Message)
       ' Removes a partly written file, so the next start tries to create it again.
-      File.Delete(Path)
+      If File.Exists(Path) Then File.Delete(Path)
       Return False
     End Try
   End Function
