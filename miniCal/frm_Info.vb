@@ -1,4 +1,4 @@
-Imports pwLicLib
+Imports cylaRia.dev
 Imports Resco.Controls.DetailView
 Imports System.ComponentModel
 Imports System.Drawing

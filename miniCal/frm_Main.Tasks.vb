@@ -2,12 +2,11 @@
 
 Imports InTheHand.WindowsMobile.PocketOutlook
 Imports System.Threading
-Imports miniCal.Utilities
-Imports miniCal.Global_Fields
+Imports miniCal.modMain
 Imports Resco.Controls
 Imports Resco.Controls.AdvancedList
 Imports Microsoft.Win32
-Imports cylaRia.colorSelector
+Imports cylaRia.int.ColorSelector
 
 #End Region
 
