@@ -29,7 +29,7 @@ Partial Class frm_Info
         Me.lblOwnerName = New System.Windows.Forms.Label
         Me.dtvLicenseKey = New Resco.Controls.DetailView.DetailView
         Me.HR_Back = New System.Windows.Forms.Panel
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblProductName = New System.Windows.Forms.Label
         Me.lblVersNr = New System.Windows.Forms.Label
         Me.pbxLogo = New System.Windows.Forms.PictureBox
         Me.sipMain = New Microsoft.WindowsCE.Forms.InputPanel
@@ -93,16 +93,16 @@ Partial Class frm_Info
         Me.HR_Back.Name = "HR_Back"
         Me.HR_Back.Size = New System.Drawing.Size(224, 2)
         '
-        'Label1
+        'lblProductName
         '
-        Me.Label1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+        Me.lblProductName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Label1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.Label1.Location = New System.Drawing.Point(8, 120)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(224, 20)
-        Me.Label1.Text = "cylaRia - miniCal"
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.lblProductName.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
+        Me.lblProductName.Location = New System.Drawing.Point(8, 120)
+        Me.lblProductName.Name = "lblProductName"
+        Me.lblProductName.Size = New System.Drawing.Size(224, 20)
+        Me.lblProductName.Text = "cylaRia - miniCal"
+        Me.lblProductName.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'lblVersNr
         '
@@ -131,7 +131,7 @@ Partial Class frm_Info
         Me.ClientSize = New System.Drawing.Size(240, 268)
         Me.Controls.Add(Me.pbxLogo)
         Me.Controls.Add(Me.lblVersNr)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblProductName)
         Me.Controls.Add(Me.HR_Back)
         Me.Controls.Add(Me.dtvLicenseKey)
         Me.Controls.Add(Me.lblOwnerName)
@@ -149,7 +149,7 @@ Partial Class frm_Info
     Friend WithEvents lblOwnerName As System.Windows.Forms.Label
     Friend WithEvents dtvLicenseKey As Resco.Controls.DetailView.DetailView
     Friend WithEvents HR_Back As System.Windows.Forms.Panel
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblProductName As System.Windows.Forms.Label
     Friend WithEvents lblVersNr As System.Windows.Forms.Label
     Friend WithEvents pbxLogo As System.Windows.Forms.PictureBox
     Friend WithEvents sipMain As Microsoft.WindowsCE.Forms.InputPanel

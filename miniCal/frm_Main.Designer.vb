@@ -111,7 +111,7 @@ Partial Public Class frm_Main
         Me.advData = New Resco.Controls.AdvancedList.AdvancedList
         Me.pnlMenu = New System.Windows.Forms.Panel
         Me.dvCategories = New Resco.Controls.DetailView.DetailView
-        Me.Button21 = New OpenNETCF.Windows.Forms.Button2
+        Me.cmdCategories = New OpenNETCF.Windows.Forms.Button2
         Me.cmdTask = New OpenNETCF.Windows.Forms.Button2
         Me.cmdApp = New OpenNETCF.Windows.Forms.Button2
         Me.cmdNew = New OpenNETCF.Windows.Forms.Button2
@@ -654,7 +654,7 @@ Partial Public Class frm_Main
         Me.pnlMenu.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.pnlMenu.Controls.Add(Me.dvCategories)
-        Me.pnlMenu.Controls.Add(Me.Button21)
+        Me.pnlMenu.Controls.Add(Me.cmdCategories)
         Me.pnlMenu.Controls.Add(Me.cmdTask)
         Me.pnlMenu.Controls.Add(Me.cmdApp)
         Me.pnlMenu.Controls.Add(Me.cmdNew)
@@ -683,21 +683,21 @@ Partial Public Class frm_Main
         Me.dvCategories.TabIndex = 4
         Me.dvCategories.TabStop = False
         '
-        'Button21
+        'cmdCategories
         '
-        Me.Button21.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
+        Me.cmdCategories.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button21.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.Button21.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular)
-        Me.Button21.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Button21.ImageAlign = OpenNETCF.Drawing.ContentAlignment2.MiddleRight
-        Me.Button21.ImageIndex = -1
-        Me.Button21.ImageList = Nothing
-        Me.Button21.Location = New System.Drawing.Point(4, 46)
-        Me.Button21.Name = "Button21"
-        Me.Button21.Size = New System.Drawing.Size(115, 24)
-        Me.Button21.TabIndex = 4
-        Me.Button21.TextAlign = OpenNETCF.Drawing.ContentAlignment2.MiddleLeft
+        Me.cmdCategories.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.cmdCategories.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular)
+        Me.cmdCategories.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.cmdCategories.ImageAlign = OpenNETCF.Drawing.ContentAlignment2.MiddleRight
+        Me.cmdCategories.ImageIndex = -1
+        Me.cmdCategories.ImageList = Nothing
+        Me.cmdCategories.Location = New System.Drawing.Point(4, 46)
+        Me.cmdCategories.Name = "cmdCategories"
+        Me.cmdCategories.Size = New System.Drawing.Size(115, 24)
+        Me.cmdCategories.TabIndex = 4
+        Me.cmdCategories.TextAlign = OpenNETCF.Drawing.ContentAlignment2.MiddleLeft
         '
         'cmdTask
         '

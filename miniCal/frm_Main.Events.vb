@@ -393,7 +393,7 @@ Partial Public Class frm_Main
 
     End Sub
 
-    Private Sub Button21_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button21.Click
+    Private Sub cmdCategories_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdCategories.Click
 
         ' Selects the category item and opens its drop-down list.
         dvCategories.SelectedItem = dvCategories.Items(0)

@@ -29,7 +29,7 @@ Partial Public Class frm_Main
     Friend WithEvents cmdNew As OpenNETCF.Windows.Forms.Button2
     Friend WithEvents cmdTask As OpenNETCF.Windows.Forms.Button2
     Friend WithEvents cmdApp As OpenNETCF.Windows.Forms.Button2
-    Friend WithEvents Button21 As OpenNETCF.Windows.Forms.Button2
+    Friend WithEvents cmdCategories As OpenNETCF.Windows.Forms.Button2
     Friend WithEvents imgBool As System.Windows.Forms.ImageList
 
 #Region " Hilfs- & Systemvariablen"

@@ -25,7 +25,7 @@ Public Class MenuTests
                 OnMain(Sub(f)
                            combo = CType(f.dvCategories.Items(0), ItemComboBox)
                            Assert.Equal({"All categories", "Health", "Work"}, combo.Items.Cast(Of String))
-                           f.Button21.PerformClick()
+                           f.cmdCategories.PerformClick()
                            Assert.True(combo.DroppedDown)
                            combo.DroppedDown = False
                            Dim editor As Control = f.dvCategories.Controls.OfType(Of ComboBox).Single
