@@ -24,12 +24,11 @@ Partial Public Class frm_Main
         ' instantiate appointment collections
         Dim apps As AppointmentFolder
 
-        ' appToday holds whatever Find or FindNext returned last, in every section, not only
-        ' today's.
-        Dim appToday As Appointment
-        ' Despite its name, appsCurWeek collects today's appointments. appsCurMonth is shared by
-        ' the rest-of-month section and the whole-month view, which never both run in one call.
-        Dim appsCurWeek As New ArrayList
+        ' appFound holds whatever Find or FindNext returned last, in every section.
+        Dim appFound As Appointment
+        ' appsCurMonth is shared by the rest-of-month section and the whole-month view, which
+        ' never both run in one call.
+        Dim appsToday As New ArrayList
         Dim appsNextWeek As New ArrayList
         Dim appsCurMonth As New ArrayList
         Dim appsNextMonth As New ArrayList
@@ -66,8 +65,8 @@ Partial Public Class frm_Main
                 ' The date is joined into the filter as text, so its format follows the current
                 ' culture's Date-to-String conversion. FindNext below continues with this same
                 ' filter.
-                appToday = apps.Items.Find("[Start] >= """ & dtToday.Date & """ AND [Start] < """ & dtToday.AddDays(1).Date & """")
-                If Not appToday Is Nothing Then
+                appFound = apps.Items.Find("[Start] >= """ & dtToday.Date & """ AND [Start] < """ & dtToday.AddDays(1).Date & """")
+                If Not appFound Is Nothing Then
                     Dim Show As Boolean = False
                     ' Unregistered rule: while fewer than three IDs are recorded, the appointment
                     ' is shown and its ID is recorded once. After that, only IDs already recorded
@@ -77,13 +76,13 @@ Partial Public Class frm_Main
                     If License.REGISTERED = False Then
                         Dim x_Item As Integer
                         If appArray.Count < 3 Then
-                            x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                            x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                             If x_Item = -1 Then
-                                appArray.Add(appToday.ItemId.ToString)
+                                appArray.Add(appFound.ItemId.ToString)
                             End If
                             Show = True
                         Else
-                            x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                            x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                             If x_Item <> -1 Then
                                 Show = True
                             Else
@@ -98,29 +97,29 @@ Partial Public Class frm_Main
                     ' commas, each part is trimmed of spaces, and each part is compared with the
                     ' selected text. For example, "Work, Home" matches a selection of "Home".
                     If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                        Dim strSplit() As String = appToday.Categories.Split(",")
+                        Dim strSplit() As String = appFound.Categories.Split(",")
                         Dim strCat As String
                         For Each strCat In strSplit
                             If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                 If Show = True Then
                                     ' The last added ID is remembered for the repeat check in the
                                     ' loop below.
-                                    ItemIDToday = appToday.ItemId.ToString
-                                    appsCurWeek.Add(appToday)
+                                    ItemIDToday = appFound.ItemId.ToString
+                                    appsToday.Add(appFound)
                                 End If
                             End If
                         Next
                     Else
                         If Show = True Then
-                            ItemIDToday = appToday.ItemId.ToString
-                            appsCurWeek.Add(appToday)
+                            ItemIDToday = appFound.ItemId.ToString
+                            appsToday.Add(appFound)
                         End If
                     End If
                     ' FindNext returning Nothing is the only way out of this loop, because
                     ' boolFound is never changed inside it.
                     Do
-                        appToday = apps.Items.FindNext()
-                        If appToday Is Nothing Then
+                        appFound = apps.Items.FindNext()
+                        If appFound Is Nothing Then
                             Exit Do
                         End If
 
@@ -129,19 +128,19 @@ Partial Public Class frm_Main
                         ' days that comes back repeatedly in a row is therefore listed once.
                         ' Same-day results with a repeated ID are kept, and a repeat separated by
                         ' another added item is not caught.
-                        If ItemIDToday = appToday.ItemId.ToString And Not (appToday.Start.Date = appToday.End.Date) Then
+                        If ItemIDToday = appFound.ItemId.ToString And Not (appFound.Start.Date = appFound.End.Date) Then
                         Else
                             Dim ShowNext As Boolean = False
                             If License.REGISTERED = False Then
                                 Dim y_Item As Integer
                                 If appArray.Count < 3 Then
-                                    y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                    y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                     If y_Item = -1 Then
-                                        appArray.Add(appToday.ItemId.ToString)
+                                        appArray.Add(appFound.ItemId.ToString)
                                     End If
                                     ShowNext = True
                                 Else
-                                    y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                    y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                     If y_Item <> -1 Then
                                         ShowNext = True
                                     Else
@@ -153,20 +152,20 @@ Partial Public Class frm_Main
                             End If
 
                             If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                                Dim strSplit() As String = appToday.Categories.Split(",")
+                                Dim strSplit() As String = appFound.Categories.Split(",")
                                 Dim strCat As String
                                 For Each strCat In strSplit
                                     If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                         If ShowNext = True Then
-                                            ItemIDToday = appToday.ItemId.ToString
-                                            appsCurWeek.Add(appToday)
+                                            ItemIDToday = appFound.ItemId.ToString
+                                            appsToday.Add(appFound)
                                         End If
                                     End If
                                 Next
                             Else
                                 If ShowNext = True Then
-                                    ItemIDToday = appToday.ItemId.ToString
-                                    appsCurWeek.Add(appToday)
+                                    ItemIDToday = appFound.ItemId.ToString
+                                    appsToday.Add(appFound)
                                 End If
                             End If
                         End If
@@ -194,22 +193,22 @@ Partial Public Class frm_Main
                 ' Both bounds are taken at midnight through .Date. The lower one is inclusive and
                 ' the upper one exclusive. Example: dtToday of 10 March gives 11 March up to the
                 ' end of 17 March.
-                appToday = apps.Items.Find("[Start] >= """ & dtToday.AddDays(1).Date & """ AND [Start] < """ & dtToday.AddDays(8).Date & """")
+                appFound = apps.Items.Find("[Start] >= """ & dtToday.AddDays(1).Date & """ AND [Start] < """ & dtToday.AddDays(8).Date & """")
 
-                If Not appToday Is Nothing Then
+                If Not appFound Is Nothing Then
                     Dim Show As Boolean = False
                     ' appArray carries over from the today section, so IDs recorded there count
                     ' toward the three here.
                     If License.REGISTERED = False Then
                         Dim x_Item As Integer
                         If appArray.Count < 3 Then
-                            x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                            x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                             If x_Item = -1 Then
-                                appArray.Add(appToday.ItemId.ToString)
+                                appArray.Add(appFound.ItemId.ToString)
                             End If
                             Show = True
                         Else
-                            x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                            x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                             If x_Item <> -1 Then
                                 Show = True
                             Else
@@ -220,45 +219,45 @@ Partial Public Class frm_Main
                         Show = True
                     End If
                     If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                        Dim strSplit() As String = appToday.Categories.Split(",")
+                        Dim strSplit() As String = appFound.Categories.Split(",")
                         Dim strCat As String
                         For Each strCat In strSplit
                             If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                 If Show = True Then
                                     ' The last added ID is remembered for the repeat check in the
                                     ' loop below.
-                                    ItemIDNextWeek = appToday.ItemId.ToString
-                                    appsNextWeek.Add(appToday)
+                                    ItemIDNextWeek = appFound.ItemId.ToString
+                                    appsNextWeek.Add(appFound)
                                 End If
                             End If
                         Next
                     Else
                         If Show = True Then
-                            ItemIDNextWeek = appToday.ItemId.ToString
-                            appsNextWeek.Add(appToday)
+                            ItemIDNextWeek = appFound.ItemId.ToString
+                            appsNextWeek.Add(appFound)
                         End If
                     End If
                     Do
                         ' As in the today section, only FindNext returning Nothing ends this loop.
-                        appToday = apps.Items.FindNext()
-                        If appToday Is Nothing Then
+                        appFound = apps.Items.FindNext()
+                        If appFound Is Nothing Then
                             Exit Do
                         End If
 
                         ' Same multi-day repeat check as for today, against ItemIDNextWeek.
-                        If ItemIDNextWeek = appToday.ItemId.ToString And Not (appToday.Start.Date = appToday.End.Date) Then
+                        If ItemIDNextWeek = appFound.ItemId.ToString And Not (appFound.Start.Date = appFound.End.Date) Then
                         Else
                             Dim ShowNext As Boolean = False
                             If License.REGISTERED = False Then
                                 Dim y_Item As Integer
                                 If appArray.Count < 3 Then
-                                    y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                    y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                     If y_Item = -1 Then
-                                        appArray.Add(appToday.ItemId.ToString)
+                                        appArray.Add(appFound.ItemId.ToString)
                                     End If
                                     ShowNext = True
                                 Else
-                                    y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                    y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                     If y_Item <> -1 Then
                                         ShowNext = True
                                     Else
@@ -270,20 +269,20 @@ Partial Public Class frm_Main
                             End If
 
                             If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                                Dim strSplit() As String = appToday.Categories.Split(",")
+                                Dim strSplit() As String = appFound.Categories.Split(",")
                                 Dim strCat As String
                                 For Each strCat In strSplit
                                     If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                         If ShowNext = True Then
-                                            ItemIDNextWeek = appToday.ItemId.ToString
-                                            appsNextWeek.Add(appToday)
+                                            ItemIDNextWeek = appFound.ItemId.ToString
+                                            appsNextWeek.Add(appFound)
                                         End If
                                     End If
                                 Next
                             Else
                                 If ShowNext = True Then
-                                    ItemIDNextWeek = appToday.ItemId.ToString
-                                    appsNextWeek.Add(appToday)
+                                    ItemIDNextWeek = appFound.ItemId.ToString
+                                    appsNextWeek.Add(appFound)
                                 End If
                             End If
                         End If
@@ -298,33 +297,33 @@ Partial Public Class frm_Main
             End Try
 #End Region
 
-#Region "Termine der restlichen Woche"
+#Region "Termine im restlichen Monat"
             ' reset boolFound var
             If dtToday.Month = dtToday.AddDays(8).Month Then
                 ' This section runs only when dtToday plus 8 days is still in dtToday's month.
                 ' Example: 10 March gives 18 March, so it runs. 24 March gives 1 April, so it is
                 ' skipped, and the next-month section starts on 1 April instead.
                 boolFound = False
-                Dim ItemIDThisWeekFullMonth As String
+                Dim ItemIDRestOfMonth As String
 
 
                 Try
                     ' The range runs from dtToday plus 8 through the end of the month's last day,
                     ' taken from DaysInMonth. Example: 10 March gives 18 March up to the end of 31
                     ' March.
-                    appToday = apps.Items.Find("[Start] >= """ & dtToday.AddDays(8).Date & """ AND [Start] < """ & New Date(dtToday.Year, dtToday.Month, DateTime.DaysInMonth(dtToday.Year, dtToday.Month)).AddDays(1) & """")
-                    If Not appToday Is Nothing Then
+                    appFound = apps.Items.Find("[Start] >= """ & dtToday.AddDays(8).Date & """ AND [Start] < """ & New Date(dtToday.Year, dtToday.Month, DateTime.DaysInMonth(dtToday.Year, dtToday.Month)).AddDays(1) & """")
+                    If Not appFound Is Nothing Then
                         Dim Show As Boolean = False
                         If License.REGISTERED = False Then
                             Dim x_Item As Integer
                             If appArray.Count < 3 Then
-                                x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                 If x_Item = -1 Then
-                                    appArray.Add(appToday.ItemId.ToString)
+                                    appArray.Add(appFound.ItemId.ToString)
                                 End If
                                 Show = True
                             Else
-                                x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                 If x_Item <> -1 Then
                                     Show = True
                                 Else
@@ -335,43 +334,43 @@ Partial Public Class frm_Main
                             Show = True
                         End If
                         If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                            Dim strSplit() As String = appToday.Categories.Split(",")
+                            Dim strSplit() As String = appFound.Categories.Split(",")
                             Dim strCat As String
                             For Each strCat In strSplit
                                 If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                     If Show = True Then
-                                        ItemIDThisWeekFullMonth = appToday.ItemId.ToString
-                                        appsCurMonth.Add(appToday)
+                                        ItemIDRestOfMonth = appFound.ItemId.ToString
+                                        appsCurMonth.Add(appFound)
                                     End If
                                 End If
                             Next
                         Else
                             If Show = True Then
-                                ItemIDThisWeekFullMonth = appToday.ItemId.ToString
-                                appsCurMonth.Add(appToday)
+                                ItemIDRestOfMonth = appFound.ItemId.ToString
+                                appsCurMonth.Add(appFound)
                             End If
                         End If
                         Do
                             ' Only FindNext returning Nothing ends this loop.
-                            appToday = apps.Items.FindNext()
-                            If appToday Is Nothing Then
+                            appFound = apps.Items.FindNext()
+                            If appFound Is Nothing Then
                                 Exit Do
                             End If
 
-                            ' Same multi-day repeat check, against ItemIDThisWeekFullMonth.
-                            If ItemIDThisWeekFullMonth = appToday.ItemId.ToString And Not (appToday.Start.Date = appToday.End.Date) Then
+                            ' Same multi-day repeat check, against ItemIDRestOfMonth.
+                            If ItemIDRestOfMonth = appFound.ItemId.ToString And Not (appFound.Start.Date = appFound.End.Date) Then
                             Else
                                 Dim ShowNext As Boolean = False
                                 If License.REGISTERED = False Then
                                     Dim y_Item As Integer
                                     If appArray.Count < 3 Then
-                                        y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                        y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                         If y_Item = -1 Then
-                                            appArray.Add(appToday.ItemId.ToString)
+                                            appArray.Add(appFound.ItemId.ToString)
                                         End If
                                         ShowNext = True
                                     Else
-                                        y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                        y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                         If y_Item <> -1 Then
                                             ShowNext = True
                                         Else
@@ -383,20 +382,20 @@ Partial Public Class frm_Main
                                 End If
 
                                 If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                                    Dim strSplit() As String = appToday.Categories.Split(",")
+                                    Dim strSplit() As String = appFound.Categories.Split(",")
                                     Dim strCat As String
                                     For Each strCat In strSplit
                                         If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                             If ShowNext = True Then
-                                                ItemIDThisWeekFullMonth = appToday.ItemId.ToString
-                                                appsCurMonth.Add(appToday)
+                                                ItemIDRestOfMonth = appFound.ItemId.ToString
+                                                appsCurMonth.Add(appFound)
                                             End If
                                         End If
                                     Next
                                 Else
                                     If ShowNext = True Then
-                                        ItemIDThisWeekFullMonth = appToday.ItemId.ToString
-                                        appsCurMonth.Add(appToday)
+                                        ItemIDRestOfMonth = appFound.ItemId.ToString
+                                        appsCurMonth.Add(appFound)
                                     End If
                                 End If
                             End If
@@ -426,20 +425,20 @@ Partial Public Class frm_Main
                     ' AddMonths(1) supplies only the year and month, so December rolls into
                     ' January of the next year. Its day part is not used, so 31 January still
                     ' yields February.
-                    appToday = apps.Items.Find("[Start] >= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, dtToday.AddDays(8).Day) & """ AND [Start] < """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, DateTime.DaysInMonth(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month)).AddDays(1) & """")
+                    appFound = apps.Items.Find("[Start] >= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, dtToday.AddDays(8).Day) & """ AND [Start] < """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, DateTime.DaysInMonth(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month)).AddDays(1) & """")
 
-                    If Not appToday Is Nothing Then
+                    If Not appFound Is Nothing Then
                         Dim Show As Boolean = False
                         If License.REGISTERED = False Then
                             Dim x_Item As Integer
                             If appArray.Count < 3 Then
-                                x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                 If x_Item = -1 Then
-                                    appArray.Add(appToday.ItemId.ToString)
+                                    appArray.Add(appFound.ItemId.ToString)
                                 End If
                                 Show = True
                             Else
-                                x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                 If x_Item <> -1 Then
                                     Show = True
                                 Else
@@ -450,42 +449,42 @@ Partial Public Class frm_Main
                             Show = True
                         End If
                         If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                            Dim strSplit() As String = appToday.Categories.Split(",")
+                            Dim strSplit() As String = appFound.Categories.Split(",")
                             Dim strCat As String
                             For Each strCat In strSplit
                                 If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                     If Show = True Then
-                                        ItemIDNextMonth = appToday.ItemId.ToString
-                                        appsNextMonth.Add(appToday)
+                                        ItemIDNextMonth = appFound.ItemId.ToString
+                                        appsNextMonth.Add(appFound)
                                     End If
                                 End If
                             Next
                         Else
                             If Show = True Then
-                                ItemIDNextMonth = appToday.ItemId.ToString
-                                appsNextMonth.Add(appToday)
+                                ItemIDNextMonth = appFound.ItemId.ToString
+                                appsNextMonth.Add(appFound)
                             End If
                         End If
                         Do
-                            appToday = apps.Items.FindNext()
-                            If appToday Is Nothing Then
+                            appFound = apps.Items.FindNext()
+                            If appFound Is Nothing Then
                                 Exit Do
                             End If
 
                             ' Same multi-day repeat check, against ItemIDNextMonth.
-                            If ItemIDNextMonth = appToday.ItemId.ToString And Not (appToday.Start.Date = appToday.End.Date) Then
+                            If ItemIDNextMonth = appFound.ItemId.ToString And Not (appFound.Start.Date = appFound.End.Date) Then
                             Else
                                 Dim ShowNext As Boolean = False
                                 If License.REGISTERED = False Then
                                     Dim y_Item As Integer
                                     If appArray.Count < 3 Then
-                                        y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                        y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                         If y_Item = -1 Then
-                                            appArray.Add(appToday.ItemId.ToString)
+                                            appArray.Add(appFound.ItemId.ToString)
                                         End If
                                         ShowNext = True
                                     Else
-                                        y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                        y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                         If y_Item <> -1 Then
                                             ShowNext = True
                                         Else
@@ -497,20 +496,20 @@ Partial Public Class frm_Main
                                 End If
 
                                 If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                                    Dim strSplit() As String = appToday.Categories.Split(",")
+                                    Dim strSplit() As String = appFound.Categories.Split(",")
                                     Dim strCat As String
                                     For Each strCat In strSplit
                                         If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                             If ShowNext = True Then
-                                                ItemIDNextMonth = appToday.ItemId.ToString
-                                                appsNextMonth.Add(appToday)
+                                                ItemIDNextMonth = appFound.ItemId.ToString
+                                                appsNextMonth.Add(appFound)
                                             End If
                                         End If
                                     Next
                                 Else
                                     If ShowNext = True Then
-                                        ItemIDNextMonth = appToday.ItemId.ToString
-                                        appsNextMonth.Add(appToday)
+                                        ItemIDNextMonth = appFound.ItemId.ToString
+                                        appsNextMonth.Add(appFound)
                                     End If
                                 End If
                             End If
@@ -527,20 +526,20 @@ Partial Public Class frm_Main
                 Try
                     ' The whole of next month, from day 1 to the end of the last day given by
                     ' DaysInMonth.
-                    appToday = apps.Items.Find("[Start] >= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, 1) & """ AND [Start] < """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, DateTime.DaysInMonth(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month)).AddDays(1) & """")
+                    appFound = apps.Items.Find("[Start] >= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, 1) & """ AND [Start] < """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, DateTime.DaysInMonth(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month)).AddDays(1) & """")
 
-                    If Not appToday Is Nothing Then
+                    If Not appFound Is Nothing Then
                         Dim Show As Boolean = False
                         If License.REGISTERED = False Then
                             Dim x_Item As Integer
                             If appArray.Count < 3 Then
-                                x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                 If x_Item = -1 Then
-                                    appArray.Add(appToday.ItemId.ToString)
+                                    appArray.Add(appFound.ItemId.ToString)
                                 End If
                                 Show = True
                             Else
-                                x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                 If x_Item <> -1 Then
                                     Show = True
                                 Else
@@ -551,42 +550,42 @@ Partial Public Class frm_Main
                             Show = True
                         End If
                         If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                            Dim strSplit() As String = appToday.Categories.Split(",")
+                            Dim strSplit() As String = appFound.Categories.Split(",")
                             Dim strCat As String
                             For Each strCat In strSplit
                                 If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                     If Show = True Then
-                                        ItemIDNextMonth = appToday.ItemId.ToString
-                                        appsNextMonth.Add(appToday)
+                                        ItemIDNextMonth = appFound.ItemId.ToString
+                                        appsNextMonth.Add(appFound)
                                     End If
                                 End If
                             Next
                         Else
                             If Show = True Then
-                                ItemIDNextMonth = appToday.ItemId.ToString
-                                appsNextMonth.Add(appToday)
+                                ItemIDNextMonth = appFound.ItemId.ToString
+                                appsNextMonth.Add(appFound)
                             End If
                         End If
                         Do
-                            appToday = apps.Items.FindNext()
-                            If appToday Is Nothing Then
+                            appFound = apps.Items.FindNext()
+                            If appFound Is Nothing Then
                                 Exit Do
                             End If
 
                             ' Same multi-day repeat check, against ItemIDNextMonth.
-                            If ItemIDNextMonth = appToday.ItemId.ToString And Not (appToday.Start.Date = appToday.End.Date) Then
+                            If ItemIDNextMonth = appFound.ItemId.ToString And Not (appFound.Start.Date = appFound.End.Date) Then
                             Else
                                 Dim ShowNext As Boolean = False
                                 If License.REGISTERED = False Then
                                     Dim y_Item As Integer
                                     If appArray.Count < 3 Then
-                                        y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                        y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                         If y_Item = -1 Then
-                                            appArray.Add(appToday.ItemId.ToString)
+                                            appArray.Add(appFound.ItemId.ToString)
                                         End If
                                         ShowNext = True
                                     Else
-                                        y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                        y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                         If y_Item <> -1 Then
                                             ShowNext = True
                                         Else
@@ -598,20 +597,20 @@ Partial Public Class frm_Main
                                 End If
 
                                 If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                                    Dim strSplit() As String = appToday.Categories.Split(",")
+                                    Dim strSplit() As String = appFound.Categories.Split(",")
                                     Dim strCat As String
                                     For Each strCat In strSplit
                                         If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                             If ShowNext = True Then
-                                                ItemIDNextMonth = appToday.ItemId.ToString
-                                                appsNextMonth.Add(appToday)
+                                                ItemIDNextMonth = appFound.ItemId.ToString
+                                                appsNextMonth.Add(appFound)
                                             End If
                                         End If
                                     Next
                                 Else
                                     If ShowNext = True Then
-                                        ItemIDNextMonth = appToday.ItemId.ToString
-                                        appsNextMonth.Add(appToday)
+                                        ItemIDNextMonth = appFound.ItemId.ToString
+                                        appsNextMonth.Add(appFound)
                                     End If
                                 End If
                             End If
@@ -630,7 +629,7 @@ Partial Public Class frm_Main
 
             ' Rows are rendered only after every section is collected. A section header is added
             ' only when its section has rows, so empty sections leave no heading.
-            intCount = appsCurWeek.Count
+            intCount = appsToday.Count
 
             If intCount <> 0 Then
                 ' Header rows use template 0 with a single cell (cell 0). Appointment rows use
@@ -646,7 +645,7 @@ Partial Public Class frm_Main
                 ' body, 8 ItemId. Cells 0, 3 and 4 stay unset on appointment rows.
                 clsRow = New Resco.Controls.AdvancedList.Row(appTpl, appTplSel, 9)
 
-                With CType(appsCurWeek(i), Appointment)
+                With CType(appsToday(i), Appointment)
                     clsRow(1) = .Subject.ToString
                     ' For today, an all-day item shows the all-day label in place of a start time.
                     If .AllDayEvent = True Then
@@ -830,21 +829,21 @@ Partial Public Class frm_Main
             Try
                 ' The range runs from the 1st to the end of the last day of dtToday's month via
                 ' DaysInMonth, so a leap-year February ends on the 29th.
-                appToday = apps.Items.Find("[Start] >= """ & New Date(dtToday.Year, dtToday.Month, 1) & """ AND [Start] < """ & New Date(dtToday.Year, dtToday.Month, DateTime.DaysInMonth(dtToday.Year, dtToday.Month)).AddDays(1) & """")
-                If Not appToday Is Nothing Then
+                appFound = apps.Items.Find("[Start] >= """ & New Date(dtToday.Year, dtToday.Month, 1) & """ AND [Start] < """ & New Date(dtToday.Year, dtToday.Month, DateTime.DaysInMonth(dtToday.Year, dtToday.Month)).AddDays(1) & """")
+                If Not appFound Is Nothing Then
                     Dim Show As Boolean = False
                     ' Same three-ID rule as in the grouped view, with appArray starting empty for
                     ' this call.
                     If License.REGISTERED = False Then
                         Dim x_Item As Integer
                         If appArray.Count < 3 Then
-                            x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                            x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                             If x_Item = -1 Then
-                                appArray.Add(appToday.ItemId.ToString)
+                                appArray.Add(appFound.ItemId.ToString)
                             End If
                             Show = True
                         Else
-                            x_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                            x_Item = appArray.IndexOf(appFound.ItemId.ToString)
                             If x_Item <> -1 Then
                                 Show = True
                             Else
@@ -855,42 +854,42 @@ Partial Public Class frm_Main
                         Show = True
                     End If
                     If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                        Dim strSplit() As String = appToday.Categories.Split(",")
+                        Dim strSplit() As String = appFound.Categories.Split(",")
                         Dim strCat As String
                         For Each strCat In strSplit
                             If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                 If Show = True Then
-                                    ItemIDThisMonth = appToday.ItemId.ToString
-                                    appsCurMonth.Add(appToday)
+                                    ItemIDThisMonth = appFound.ItemId.ToString
+                                    appsCurMonth.Add(appFound)
                                 End If
                             End If
                         Next
                     Else
                         If Show = True Then
-                            ItemIDThisMonth = appToday.ItemId.ToString
-                            appsCurMonth.Add(appToday)
+                            ItemIDThisMonth = appFound.ItemId.ToString
+                            appsCurMonth.Add(appFound)
                         End If
                     End If
                     Do
-                        appToday = apps.Items.FindNext()
-                        If appToday Is Nothing Then
+                        appFound = apps.Items.FindNext()
+                        If appFound Is Nothing Then
                             Exit Do
                         End If
 
                         ' Same multi-day repeat check, against ItemIDThisMonth.
-                        If ItemIDThisMonth = appToday.ItemId.ToString And Not (appToday.Start.Date = appToday.End.Date) Then
+                        If ItemIDThisMonth = appFound.ItemId.ToString And Not (appFound.Start.Date = appFound.End.Date) Then
                         Else
                             Dim ShowNext As Boolean = False
                             If License.REGISTERED = False Then
                                 Dim y_Item As Integer
                                 If appArray.Count < 3 Then
-                                    y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                    y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                     If y_Item = -1 Then
-                                        appArray.Add(appToday.ItemId.ToString)
+                                        appArray.Add(appFound.ItemId.ToString)
                                     End If
                                     ShowNext = True
                                 Else
-                                    y_Item = appArray.IndexOf(appToday.ItemId.ToString)
+                                    y_Item = appArray.IndexOf(appFound.ItemId.ToString)
                                     If y_Item <> -1 Then
                                         ShowNext = True
                                     Else
@@ -902,20 +901,20 @@ Partial Public Class frm_Main
                             End If
 
                             If CType(dvCategories.Items(0), ItemComboBox).SelectedIndex <> 0 Then
-                                Dim strSplit() As String = appToday.Categories.Split(",")
+                                Dim strSplit() As String = appFound.Categories.Split(",")
                                 Dim strCat As String
                                 For Each strCat In strSplit
                                     If strCat.Trim(" ") = dvCategories.Items(0).Text Then
                                         If ShowNext = True Then
-                                            ItemIDThisMonth = appToday.ItemId.ToString
-                                            appsCurMonth.Add(appToday)
+                                            ItemIDThisMonth = appFound.ItemId.ToString
+                                            appsCurMonth.Add(appFound)
                                         End If
                                     End If
                                 Next
                             Else
                                 If ShowNext = True Then
-                                    ItemIDThisMonth = appToday.ItemId.ToString
-                                    appsCurMonth.Add(appToday)
+                                    ItemIDThisMonth = appFound.ItemId.ToString
+                                    appsCurMonth.Add(appFound)
                                 End If
                             End If
                         End If

@@ -75,7 +75,7 @@ Partial Public Class frm_Main
                     EOL = True
                     ' With EOL already True the While below does not run; the jump only skips the
                     ' Else branch.
-                    GoTo lb_123
+                    GoTo lb_TodayNext
 
                 Else
                     Dim addInList As Boolean = False
@@ -122,7 +122,7 @@ Partial Public Class frm_Main
                 End If
 
 
-lb_123:
+lb_TodayNext:
                 ' FindNext continues from the last match of the Find above. The loop stops when it
                 ' returns Nothing, or when it returns the task last added to this group. id_today
                 ' changes only when a task is added, so tasks skipped by the license or category
@@ -189,7 +189,7 @@ lb_123:
 
                 If (t Is Nothing) Then
                     EOL = True
-                    GoTo lb_456
+                    GoTo lb_WeekNext
 
                 Else
                     Dim addInList As Boolean = False
@@ -230,7 +230,7 @@ lb_123:
                 End If
 
 
-lb_456:
+lb_WeekNext:
 
                 While EOL = False
                     t = tc.Items.FindNext
@@ -296,7 +296,7 @@ lb_456:
                     t = tc.Items.Find("[DueDate] > """ & dtToday.AddDays(7).Date & """ AND [DueDate] <= """ & New Date(dtToday.Year, dtToday.Month, DateTime.DaysInMonth(dtToday.Year, dtToday.Month)) & """")
                     If (t Is Nothing) Then
                         EOL = True
-                        GoTo lb_789
+                        GoTo lb_InMonthNext
                     Else
                         Dim addInList As Boolean = False
                         If Not License.REGISTERED Then
@@ -334,7 +334,7 @@ lb_456:
                         End If
                     End If
 
-lb_789:
+lb_InMonthNext:
                     While EOL = False
 
                         t = tc.Items.FindNext
@@ -396,14 +396,14 @@ lb_789:
             ' year.
             If dtToday.AddDays(8).Month = dtToday.AddMonths(1).Month Then
 
-                'get each other
+                'get next month
                 Try
-                    Dim id_2 As String
+                    Dim id_nextMonth As String
                     t = tc.Items.Find("[DueDate] >= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, dtToday.AddDays(8).Day) & """ AND [DueDate] <= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, DateTime.DaysInMonth(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month)) & """")
 
                     If (t Is Nothing) Then
                         EOL = True
-                        GoTo lb_abc
+                        GoTo lb_AfterWeekNext
                     Else
                         Dim addInList As Boolean = False
                         If Not License.REGISTERED Then
@@ -428,25 +428,25 @@ lb_789:
                             For Each tsub In tstr
                                 If (tsub.Trim(" ")) = (dvCategories.Items(0).Text) Then
                                     If addInList = True Then
-                                        id_2 = t.ItemId.ToString
+                                        id_nextMonth = t.ItemId.ToString
                                         AfterMonth_List.Add(t)
                                     End If
                                 End If
                             Next
                         Else
                             If addInList = True Then
-                                id_2 = t.ItemId.ToString
+                                id_nextMonth = t.ItemId.ToString
                                 AfterMonth_List.Add(t)
                             End If
                         End If
                     End If
-lb_abc:
+lb_AfterWeekNext:
                     While EOL = False
                         t = tc.Items.FindNext
                         If t Is Nothing Then
                             EOL = True
 
-                        ElseIf id_2 = t.ItemId.ToString Then
+                        ElseIf id_nextMonth = t.ItemId.ToString Then
                             EOL = True
 
                         Else
@@ -473,14 +473,14 @@ lb_abc:
                                 For Each tsub In tstr
                                     If tsub.Trim(" ") = dvCategories.Items(0).Text Then
                                         If addInList = True Then
-                                            id_2 = t.ItemId.ToString
+                                            id_nextMonth = t.ItemId.ToString
                                             AfterMonth_List.Add(t)
                                         End If
                                     End If
                                 Next
                             Else
                                 If addInList = True Then
-                                    id_2 = t.ItemId.ToString
+                                    id_nextMonth = t.ItemId.ToString
                                     AfterMonth_List.Add(t)
                                 End If
                             End If
@@ -493,16 +493,16 @@ lb_abc:
 
             Else
 
-                'get each other
+                'get next month
                 Try
-                    Dim id_2 As String
+                    Dim id_nextMonth As String
                     ' Here today plus eight is still in this month, so the whole of next month is
                     ' taken from the 1st to its last day.
                     t = tc.Items.Find("[DueDate] >= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, 1) & """ AND [DueDate] <= """ & New Date(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month, DateTime.DaysInMonth(dtToday.AddMonths(1).Year, dtToday.AddMonths(1).Month)) & """")
 
                     If (t Is Nothing) Then
                         EOL = True
-                        GoTo lb_def
+                        GoTo lb_AfterMonthNext
                     Else
                         Dim addInList As Boolean = False
                         If Not License.REGISTERED Then
@@ -527,25 +527,25 @@ lb_abc:
                             For Each tsub In tstr
                                 If (tsub.Trim(" ")) = (dvCategories.Items(0).Text) Then
                                     If addInList = True Then
-                                        id_2 = t.ItemId.ToString
+                                        id_nextMonth = t.ItemId.ToString
                                         AfterMonth_List.Add(t)
                                     End If
                                 End If
                             Next
                         Else
                             If addInList = True Then
-                                id_2 = t.ItemId.ToString
+                                id_nextMonth = t.ItemId.ToString
                                 AfterMonth_List.Add(t)
                             End If
                         End If
                     End If
-lb_def:
+lb_AfterMonthNext:
                     While EOL = False
                         t = tc.Items.FindNext
                         If t Is Nothing Then
                             EOL = True
 
-                        ElseIf id_2 = t.ItemId.ToString Then
+                        ElseIf id_nextMonth = t.ItemId.ToString Then
                             EOL = True
 
                         Else
@@ -572,14 +572,14 @@ lb_def:
                                 For Each tsub In tstr
                                     If tsub.Trim(" ") = dvCategories.Items(0).Text Then
                                         If addInList = True Then
-                                            id_2 = t.ItemId.ToString
+                                            id_nextMonth = t.ItemId.ToString
                                             AfterMonth_List.Add(t)
                                         End If
                                     End If
                                 Next
                             Else
                                 If addInList = True Then
-                                    id_2 = t.ItemId.ToString
+                                    id_nextMonth = t.ItemId.ToString
                                     AfterMonth_List.Add(t)
                                 End If
                             End If
@@ -840,7 +840,7 @@ lb_def:
 
                 If (t Is Nothing) Then
                     EOL = True
-                    GoTo lb_ghi
+                    GoTo lb_MonthNext
 
                 Else
                     Dim addInList As Boolean = False
@@ -880,7 +880,7 @@ lb_def:
                 End If
 
 
-lb_ghi:
+lb_MonthNext:
 
                 ' The walk uses the same stop rules as in day mode: Nothing, or the task last
                 ' added to this group.
