@@ -19,11 +19,9 @@ Public Class cls_ColorScheme
         Get
             Dim str As String = drow("BackColor").ToString
             Dim s() As String = str.Split(",")
-            Dim c As System.Drawing.Color
             ' Expects "R,G,B" text such as "255,128,0", giving a colour with alpha 255. Fewer than
             ' three parts, or a part outside 0 to 255, throws.
-            c = Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
-            Return c
+            Return Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
         End Get
         Set(ByVal value As System.Drawing.Color)
             ' Alpha is dropped. Changes stay in memory until SaveColors is called.
@@ -35,9 +33,7 @@ Public Class cls_ColorScheme
         Get
             Dim str As String = drow("TabBackColor").ToString
             Dim s() As String = str.Split(",")
-            Dim c As System.Drawing.Color
-            c = Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
-            Return c
+            Return Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
         End Get
         Set(ByVal value As System.Drawing.Color)
             drow("TabBackColor") = value.R & "," & value.G & "," & value.B
@@ -48,9 +44,7 @@ Public Class cls_ColorScheme
         Get
             Dim str As String = drow("TabHeadColor").ToString
             Dim s() As String = str.Split(",")
-            Dim c As System.Drawing.Color
-            c = Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
-            Return c
+            Return Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
         End Get
         Set(ByVal value As System.Drawing.Color)
             drow("TabHeadColor") = value.R & "," & value.G & "," & value.B
@@ -61,9 +55,7 @@ Public Class cls_ColorScheme
         Get
             Dim str As String = drow("TabSelColor").ToString
             Dim s() As String = str.Split(",")
-            Dim c As System.Drawing.Color
-            c = Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
-            Return c
+            Return Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
         End Get
         Set(ByVal value As System.Drawing.Color)
             drow("TabSelColor") = value.R & "," & value.G & "," & value.B
@@ -74,9 +66,7 @@ Public Class cls_ColorScheme
         Get
             Dim str As String = drow("MenuBackColor").ToString
             Dim s() As String = str.Split(",")
-            Dim c As System.Drawing.Color
-            c = Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
-            Return c
+            Return Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
         End Get
         Set(ByVal value As System.Drawing.Color)
             drow("MenuBackColor") = value.R & "," & value.G & "," & value.B
@@ -87,9 +77,7 @@ Public Class cls_ColorScheme
         Get
             Dim str As String = drow("ButtonColor").ToString
             Dim s() As String = str.Split(",")
-            Dim c As System.Drawing.Color
-            c = Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
-            Return c
+            Return Color.FromArgb(CInt(s(0)), CInt(s(1)), CInt(s(2)))
         End Get
         Set(ByVal value As System.Drawing.Color)
             drow("ButtonColor") = value.R & "," & value.G & "," & value.B

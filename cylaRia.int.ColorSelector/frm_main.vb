@@ -132,7 +132,6 @@ Public Class frm_Main
                 ' Templates 0 and 1 are the designer's tmplBasic and tmplLand, so the first
                 ' cloned template lands at index 2.
                 cntPropColor += 1
-                cTmpl = New RowTemplate
                 ' Landscape uses tmplLand's wider cells. Each row needs its own cloned
                 ' template because the colours are set on the template cells.
                 If Me.Width > Me.Height Then

@@ -703,10 +703,10 @@ Partial Public Class frm_Main
                         ' "14:30" stays as it is, while "2:30 PM" becomes "2:30 P", giving "Mo,
                         ' 2:30 P" for a Monday. Substring(0, 2) needs an abbreviated day name of
                         ' at least two characters.
-                        If Format(.Start, "t").ToString.Length > 5 Then
-                            clsRow(2) = Format(.Start, "ddd").ToString.Substring(0, 2) & ", " & Format(.Start, "t").Substring(0, Format(.Start, "t").ToString.Length - 1)
+                        If Format(.Start, "t").Length > 5 Then
+                            clsRow(2) = Format(.Start, "ddd").Substring(0, 2) & ", " & Format(.Start, "t").Substring(0, Format(.Start, "t").Length - 1)
                         Else
-                            clsRow(2) = Format(.Start, "ddd").ToString.Substring(0, 2) & ", " & Format(.Start, "t")
+                            clsRow(2) = Format(.Start, "ddd").Substring(0, 2) & ", " & Format(.Start, "t")
                         End If
                         If .Start.Date = .End.Date Then
                             clsRow(6) = clsLang.getMessage("lbl_Duration") & ": " & Format(.Start, "t") & " - " & Format(.End, "t")

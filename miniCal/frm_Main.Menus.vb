@@ -258,12 +258,12 @@ Partial Public Class frm_Main
 			Case MenuType.mnuNew 'New
 				Me.advL_MenuSys.DataRows.Clear()
 				Dim rowX As Resco.Controls.AdvancedList.Row = New Resco.Controls.AdvancedList.Row(0, 0, 2)
-				rowX.Item(0) = CInt(14)
+				rowX.Item(0) = 14
 				rowX.Item(1) = clsLang.getMessage("lbl_Appointment")
 				Me.advL_MenuSys.DataRows.Insert(0, rowX)
 
 				rowX = New Resco.Controls.AdvancedList.Row(0, 0, 2)
-				rowX.Item(0) = CInt(15)
+				rowX.Item(0) = 15
 				rowX.Item(1) = clsLang.getMessage("lbl_Task")
 				Me.advL_MenuSys.DataRows.Insert(1, rowX)
 

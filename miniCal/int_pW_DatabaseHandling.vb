@@ -131,7 +131,7 @@ Public Class int_pW_DatabaseHandling
   Public Function MakeDBMoney(ByVal Value As String) As String
 
     ' Umwandeln in Datenbankkompatibles Format (Double)
-    MakeDBMoney = Format(Value, "General Number").ToString
+    MakeDBMoney = Format(Value, "General Number")
     ' Stores "." as the separator whatever the culture; with intDecimal "," the input 12,5 is
     ' stored as 12.5.
     MakeDBMoney = MakeDBMoney.Replace(intDecimal, ".")

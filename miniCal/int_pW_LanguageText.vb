@@ -46,8 +46,7 @@ Public Class int_pW_LanguageText
   Public Function getMessage(ByVal TextID As String) As String
     ' Return the text which goes with the passed ID.
     If boolError Then Return "***ERR LANG***"
-    Dim dtblLang As New DataTable()
-    dtblLang = Me.dsetData.Tables.Item(0)
+    Dim dtblLang As DataTable = Me.dsetData.Tables.Item(0)
     Try
       ' getMessage selects the text from the table, and returns the value.
       Dim str As String = dtblLang.Rows(0)(TextID)
@@ -60,8 +59,7 @@ Public Class int_pW_LanguageText
 
   Private Shared Function AppPath() As String
     ' Rückgabe komplette Dateinamen mit Pfad
-    Dim B = Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location)
-    Return B
+    Return Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location)
   End Function   ' AppPath()
 
 End Class

@@ -95,9 +95,7 @@ Module modMain
         PO.Dispose()
     End Sub
     Public Function AppPath() As String
-        Dim strAppPath As String
-        strAppPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
-        Return strAppPath
+        Return System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
     End Function
 
     ''' <summary>
