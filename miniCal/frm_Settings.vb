@@ -97,9 +97,9 @@ Partial Public Class frm_Settings
 
     Private Sub detVSettings_ItemChanged(ByVal sender As Object, ByVal e As Resco.Controls.DetailView.ItemEventArgs) Handles detVSettings.ItemChanged
         ' Item 0 is cbxMenuStyle, the first item added to detVSettings. As in the Load handler,
-        ' the sound row is shown only for the cylaRia style (index 0).
+        ' the sound row is shown only for the cylaRia style.
         If e.item.Index = 0 Then
-            If CType(e.item, Resco.Controls.DetailView.ItemComboBox).SelectedIndex = 0 Then
+            If CType(e.item, Resco.Controls.DetailView.ItemComboBox).SelectedIndex = MenuDesign.cylaRia Then
                 Me.detVSettings.Items("cbxMenuSound").Visible = True
             Else
                 Me.detVSettings.Items("cbxMenuSound").Visible = False

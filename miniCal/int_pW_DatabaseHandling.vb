@@ -29,7 +29,7 @@ Public Class int_pW_DatabaseHandling
   End Function
 
   Private Function createDatabase(ByVal Path As String) As Boolean
-    ' შემქმნელი ბაზა
+    ' Datenbank erstellen
 
     Try
       ' The file is written without a schema, so on reload ReadXml infers every column as a
